@@ -57,7 +57,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControlHeading() As HtmlGenericControl
         Dim control As HtmlGenericControl = New HtmlGenericControl("label")
-        Me.Heading = control
+        MyBase.Heading = control
         control.TemplateControl = Me
         control.ID = "Heading"
         CType(control, IAttributeAccessor).SetAttribute("class", "black")
@@ -69,7 +69,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControlvldSummary() As ValidationSummary
         Dim control As ValidationSummary = New ValidationSummary()
-        Me.vldSummary = control
+        MyBase.vldSummary = control
         control.TemplateControl = Me
         control.ApplyStyleSheetSkin(Me)
         control.ID = "vldSummary"
@@ -96,7 +96,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControlc_sign() As RadioButton
         Dim control As RadioButton = New RadioButton()
-        Me.c_sign = control
+        MyBase.c_sign = control
         control.ApplyStyleSheetSkin(Me)
         control.ID = "c_sign"
         CType(control, IAttributeAccessor).SetAttribute("class", "cbclasssin")
@@ -114,7 +114,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxSignInRow() As HtmlGenericControl
         Dim control As HtmlGenericControl = New HtmlGenericControl("div")
-        Me.uxSignInRow = control
+        MyBase.uxSignInRow = control
         control.TemplateControl = Me
         CType(control, IAttributeAccessor).SetAttribute("class", "col-xs-2")
         control.ID = "uxSignInRow"
@@ -132,7 +132,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControlc_Profile() As RadioButton
         Dim control As RadioButton = New RadioButton()
-        Me.c_Profile = control
+        MyBase.c_Profile = control
         control.ApplyStyleSheetSkin(Me)
         control.ID = "c_Profile"
         CType(control, IAttributeAccessor).SetAttribute("class", "cbclasssin")
@@ -146,7 +146,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxProfileRow() As HtmlGenericControl
         Dim control As HtmlGenericControl = New HtmlGenericControl("div")
-        Me.uxProfileRow = control
+        MyBase.uxProfileRow = control
         control.TemplateControl = Me
         CType(control, IAttributeAccessor).SetAttribute("class", "col-xs-2")
         control.ID = "uxProfileRow"
@@ -165,7 +165,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControlc_Tran() As RadioButton
         Dim control As RadioButton = New RadioButton()
-        Me.c_Tran = control
+        MyBase.c_Tran = control
         control.ApplyStyleSheetSkin(Me)
         control.ID = "c_Tran"
         CType(control, IAttributeAccessor).SetAttribute("class", "cbclasssin")
@@ -179,7 +179,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxTranRow() As HtmlGenericControl
         Dim control As HtmlGenericControl = New HtmlGenericControl("div")
-        Me.uxTranRow = control
+        MyBase.uxTranRow = control
         control.TemplateControl = Me
         CType(control, IAttributeAccessor).SetAttribute("class", "col-xs-3")
         control.ID = "uxTranRow"
@@ -197,7 +197,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxSignMessage() As Label
         Dim control As Label = New Label()
-        Me.uxSignMessage = control
+        MyBase.uxSignMessage = control
         control.TemplateControl = Me
         control.ApplyStyleSheetSkin(Me)
         control.ID = "uxSignMessage"
@@ -208,7 +208,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxOldPassword() As TextBox
         Dim control As TextBox = New TextBox()
-        Me.uxOldPassword = control
+        MyBase.uxOldPassword = control
         control.ApplyStyleSheetSkin(Me)
         control.ID = "uxOldPassword"
         CType(control, IAttributeAccessor).SetAttribute("class", "form-control")
@@ -232,7 +232,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxOldPasswordReqFieldValidator() As RequiredFieldValidator
         Dim control As RequiredFieldValidator = New RequiredFieldValidator()
-        Me.uxOldPasswordReqFieldValidator = control
+        MyBase.uxOldPasswordReqFieldValidator = control
         control.ApplyStyleSheetSkin(Me)
         control.Width = New Unit(2.0R, UnitType.Pixel)
         control.Height = New Unit(15.0R, UnitType.Pixel)
@@ -250,7 +250,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxhdOldPassword() As HiddenField
         Dim control As HiddenField = New HiddenField()
-        Me.uxhdOldPassword = control
+        MyBase.uxhdOldPassword = control
         control.ID = "uxhdOldPassword"
         Return control
     End Function
@@ -260,7 +260,7 @@ Partial Public Class changepassword_aspx
         ' This group holds the label, the text box, the required validator and the hidden field
         ' for the old password, in that rendered order.
         Dim control As HtmlGenericControl = New HtmlGenericControl("div")
-        Me.uxOldPassView = control
+        MyBase.uxOldPassView = control
         CType(control, IAttributeAccessor).SetAttribute("class", "form-group")
         control.ID = "uxOldPassView"
         Dim textBox As TextBox
@@ -283,7 +283,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxNewPassword() As TextBox
         Dim control As TextBox = New TextBox()
-        Me.uxNewPassword = control
+        MyBase.uxNewPassword = control
         control.ApplyStyleSheetSkin(Me)
         control.ID = "uxNewPassword"
         CType(control, IAttributeAccessor).SetAttribute("class", "form-control")
@@ -299,7 +299,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxNewPasswordReqFieldValidator() As RequiredFieldValidator
         Dim control As RequiredFieldValidator = New RequiredFieldValidator()
-        Me.uxNewPasswordReqFieldValidator = control
+        MyBase.uxNewPasswordReqFieldValidator = control
         control.ApplyStyleSheetSkin(Me)
         control.Width = New Unit(2.0R, UnitType.Pixel)
         control.Height = New Unit(15.0R, UnitType.Pixel)
@@ -313,7 +313,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxhdNewPassword() As HiddenField
         Dim control As HiddenField = New HiddenField()
-        Me.uxhdNewPassword = control
+        MyBase.uxhdNewPassword = control
         control.ID = "uxhdNewPassword"
         Return control
     End Function
@@ -322,7 +322,7 @@ Partial Public Class changepassword_aspx
     Private Function __BuildControluxNewPassView() As HtmlGenericControl
         ' Same layout as the old-password group, built around uxNewPassword.
         Dim control As HtmlGenericControl = New HtmlGenericControl("div")
-        Me.uxNewPassView = control
+        MyBase.uxNewPassView = control
         CType(control, IAttributeAccessor).SetAttribute("class", "form-group")
         control.ID = "uxNewPassView"
         Dim textBox As TextBox
@@ -345,7 +345,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxConfirmPassword() As TextBox
         Dim control As TextBox = New TextBox()
-        Me.uxConfirmPassword = control
+        MyBase.uxConfirmPassword = control
         control.ApplyStyleSheetSkin(Me)
         control.ID = "uxConfirmPassword"
         CType(control, IAttributeAccessor).SetAttribute("class", "form-control")
@@ -361,7 +361,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxConfirmPasswordReqFieldValidator() As RequiredFieldValidator
         Dim control As RequiredFieldValidator = New RequiredFieldValidator()
-        Me.uxConfirmPasswordReqFieldValidator = control
+        MyBase.uxConfirmPasswordReqFieldValidator = control
         control.ApplyStyleSheetSkin(Me)
         control.Width = New Unit(2.0R, UnitType.Pixel)
         control.Height = New Unit(15.0R, UnitType.Pixel)
@@ -375,7 +375,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxhdConfirmPassword() As HiddenField
         Dim control As HiddenField = New HiddenField()
-        Me.uxhdConfirmPassword = control
+        MyBase.uxhdConfirmPassword = control
         control.ID = "uxhdConfirmPassword"
         Return control
     End Function
@@ -384,7 +384,7 @@ Partial Public Class changepassword_aspx
     Private Function __BuildControluxConfirmPassView() As HtmlGenericControl
         ' Same layout as the old-password group, built around uxConfirmPassword.
         Dim control As HtmlGenericControl = New HtmlGenericControl("div")
-        Me.uxConfirmPassView = control
+        MyBase.uxConfirmPassView = control
         CType(control, IAttributeAccessor).SetAttribute("class", "form-group")
         control.ID = "uxConfirmPassView"
         Dim textBox As TextBox
@@ -421,7 +421,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxOTP() As TextBox
         Dim control As TextBox = New TextBox()
-        Me.uxOTP = control
+        MyBase.uxOTP = control
         control.ApplyStyleSheetSkin(Me)
         control.ID = "uxOTP"
         control.ForeColor = System.Drawing.Color.Black
@@ -438,7 +438,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxSendOTP() As Button
         Dim control As Button = New Button()
-        Me.uxSendOTP = control
+        MyBase.uxSendOTP = control
         control.ApplyStyleSheetSkin(Me)
         control.ID = "uxSendOTP"
         CType(control, IAttributeAccessor).SetAttribute("class", "btn btn-default")
@@ -453,7 +453,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxOTPView() As HtmlGenericControl
         Dim control As HtmlGenericControl = New HtmlGenericControl("div")
-        Me.uxOTPView = control
+        MyBase.uxOTPView = control
         CType(control, IAttributeAccessor).SetAttribute("class", "form-group")
         control.ID = "uxOTPView"
         ' The OTP block, including the ReSend OTP button, starts hidden. While hidden, none of its
@@ -494,7 +494,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxSubmit() As Button
         Dim control As Button = New Button()
-        Me.uxSubmit = control
+        MyBase.uxSubmit = control
         control.ApplyStyleSheetSkin(Me)
         control.ID = "uxSubmit"
         CType(control, IAttributeAccessor).SetAttribute("class", "btn btn-default")
@@ -506,7 +506,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxSave() As Button
         Dim control As Button = New Button()
-        Me.uxSave = control
+        MyBase.uxSave = control
         control.ApplyStyleSheetSkin(Me)
         control.ID = "uxSave"
         CType(control, IAttributeAccessor).SetAttribute("class", "btn btn-default")
@@ -523,7 +523,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxCancel() As Button
         Dim control As Button = New Button()
-        Me.uxCancel = control
+        MyBase.uxCancel = control
         control.ApplyStyleSheetSkin(Me)
         control.ID = "uxCancel"
         CType(control, IAttributeAccessor).SetAttribute("class", "btn btn-default")
@@ -537,7 +537,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxvNewPassword() As RequiredFieldValidator
         Dim control As RequiredFieldValidator = New RequiredFieldValidator()
-        Me.uxvNewPassword = control
+        MyBase.uxvNewPassword = control
         control.ApplyStyleSheetSkin(Me)
         control.ID = "uxvNewPassword"
         control.ControlToValidate = "uxNewPassword"
@@ -553,7 +553,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControluxvConfirmPassword() As RequiredFieldValidator
         Dim control As RequiredFieldValidator = New RequiredFieldValidator()
-        Me.uxvConfirmPassword = control
+        MyBase.uxvConfirmPassword = control
         control.ApplyStyleSheetSkin(Me)
         control.ID = "uxvConfirmPassword"
         control.ControlToValidate = "uxConfirmPassword"
@@ -573,7 +573,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControlRow1() As HtmlGenericControl
         Dim control As HtmlGenericControl = New HtmlGenericControl("div")
-        Me.Row1 = control
+        MyBase.Row1 = control
         control.TemplateControl = Me
         CType(control, IAttributeAccessor).SetAttribute("class", "row")
         control.ID = "Row1"
@@ -627,7 +627,7 @@ Partial Public Class changepassword_aspx
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Function __BuildControlRow3() As HtmlGenericControl
         Dim control As HtmlGenericControl = New HtmlGenericControl("div")
-        Me.Row3 = control
+        MyBase.Row3 = control
         control.TemplateControl = Me
         CType(control, IAttributeAccessor).SetAttribute("class", "row")
         control.ID = "Row3"
@@ -688,21 +688,21 @@ Partial Public Class changepassword_aspx
         ' = 6715, 6715 + 293 = 7008, and 7008 + 639 = 7647. Changing the length of one segment
         ' moves the start of every segment after it.
         Me.WriteUTF8ResourceString(__w, 5975, 740, True)
-        __w.Write(Me.uxOldPassword.ClientID)
+        __w.Write(MyBase.uxOldPassword.ClientID)
         __w.Write(""").value='';" & vbCrLf & "            document.getElementById(""")
-        __w.Write(Me.uxNewPassword.ClientID)
+        __w.Write(MyBase.uxNewPassword.ClientID)
         __w.Write(""").value = '';" & vbCrLf & "            document.getElementById(""")
-        __w.Write(Me.uxConfirmPassword.ClientID)
+        __w.Write(MyBase.uxConfirmPassword.ClientID)
         Me.WriteUTF8ResourceString(__w, 6715, 293, True)
-        __w.Write(Me.uxOldPassword.ClientID)
+        __w.Write(MyBase.uxOldPassword.ClientID)
         __w.Write(""")) {" & vbCrLf & "                document.getElementById(""")
-        __w.Write(Me.uxOldPassword.ClientID)
+        __w.Write(MyBase.uxOldPassword.ClientID)
         __w.Write(""").value = """";" & vbCrLf & "                document.getElementById(""")
-        __w.Write(Me.uxNewPassword.ClientID)
+        __w.Write(MyBase.uxNewPassword.ClientID)
         __w.Write(""").value = """";" & vbCrLf & "                document.getElementById(""")
-        __w.Write(Me.uxConfirmPassword.ClientID)
+        __w.Write(MyBase.uxConfirmPassword.ClientID)
         __w.Write(""").value = """";" & vbCrLf & "            }" & vbCrLf & "            else" & vbCrLf & "            { document.getElementById(""")
-        __w.Write(Me.uxOTP.ClientID)
+        __w.Write(MyBase.uxOTP.ClientID)
         Me.WriteUTF8ResourceString(__w, 7008, 639, True)
         ' This index must stay in step with the build order in __BuildControlContent1. Slot 0 is
         ' Heading.
