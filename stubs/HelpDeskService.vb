@@ -8,7 +8,7 @@ Imports MelleLio.WsHelpDesk.Proxy
 ''' It keeps its users in a data file (user id, then the sign-in, transaction and profile
 ''' password); the passwords it saves are kept while it runs.
 ''' </summary>
-<ServiceBehavior(InstanceContextMode:=InstanceContextMode.Single)>
+<ServiceBehavior(InstanceContextMode:=InstanceContextMode.Single, ConcurrencyMode:=ConcurrencyMode.Single)>
 Public Class AuthenticationService
     Implements IAuthentication
 
@@ -23,29 +23,27 @@ Public Class AuthenticationService
     End Sub
 
     Public Function ValidateAndUpdatePassword(ByVal bIsTransactionPassword As Boolean, ByVal bIsProfilePassword As Boolean, ByVal strUserId As String, ByVal strOldPassword As String, ByVal strNewPassword As String, ByVal strConfirmPassword As String, ByRef strError As String, ByVal strRecover As String, ByVal bIsProfilePasswordRequired As Boolean, ByVal bIsValidateOnly As Boolean) As Boolean Implements IAuthentication.ValidateAndUpdatePassword
-        SyncLock Users
-            Dim passwords As String() = Nothing
-            Dim kind As Integer = If(bIsTransactionPassword, 1, If(bIsProfilePassword, 2, 0))
-            Dim inUse As Boolean() = {True, strRecover = "True", bIsProfilePasswordRequired}
-            If Not Users.TryGetValue(strUserId, passwords) Then
-                strError = "User not found."
-            ElseIf strOldPassword <> passwords(kind) Then
-                strError = "Old Password is not correct."
-            ElseIf strNewPassword <> strConfirmPassword Then
-                strError = "New Password and Confirm Password are not the same."
-            ElseIf Not Regex.IsMatch(strNewPassword, "^[0-9]{6,15}$") Then
-                strError = "Password must be 6 to 15 digits."
-            ElseIf Enumerable.Range(0, 3).Any(Function(other) other <> kind AndAlso inUse(other) AndAlso passwords(other) = strNewPassword) Then
-                strError = "BothPasswordShouldNotBeSame"
-            Else
-                strError = ""
-                If Not bIsValidateOnly Then
-                    passwords(kind) = strNewPassword
-                End If
-                Return True
+        Dim passwords As String() = Nothing
+        Dim kind As Integer = If(bIsTransactionPassword, 1, If(bIsProfilePassword, 2, 0))
+        Dim inUse As Boolean() = {True, strRecover = "True", bIsProfilePasswordRequired}
+        If Not Users.TryGetValue(strUserId, passwords) Then
+            strError = "User not found."
+        ElseIf strOldPassword <> passwords(kind) Then
+            strError = "Old Password is not correct."
+        ElseIf strNewPassword <> strConfirmPassword Then
+            strError = "New Password and Confirm Password are not the same."
+        ElseIf Not Regex.IsMatch(strNewPassword, "^[0-9]{6,15}$") Then
+            strError = "Password must be 6 to 15 digits."
+        ElseIf Enumerable.Range(0, 3).Any(Function(other) other <> kind AndAlso inUse(other) AndAlso passwords(other) = strNewPassword) Then
+            strError = "BothPasswordShouldNotBeSame"
+        Else
+            strError = ""
+            If Not bIsValidateOnly Then
+                passwords(kind) = strNewPassword
             End If
-            Return False
-        End SyncLock
+            Return True
+        End If
+        Return False
     End Function
 
 End Class
