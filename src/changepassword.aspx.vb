@@ -303,8 +303,13 @@ Public Class ChangePassword
                     ' The passwords come from Session, not from the text boxes. So the values
                     ' saved are exactly the ones checked in uxSubmit_Click. The final argument is
                     ' False here and True in uxSubmit_Click.
-                    bValue = objservice.ValidateAndUpdatePassword(bIsSigninPassword, bIsProfilePassword, SessionHelper.User.UserId, Convert.ToString(Session("ChangePassword_OldPassword")), Convert.ToString(Session("ChangePassword_NewPassword")), Convert.ToString(Session("ChangePassword_ConfirmPassword")), strError, strRecover, SessionHelper.IsProfilePasswordRequired, False)
-                    objservice.Close()
+                    Try
+                        bValue = objservice.ValidateAndUpdatePassword(bIsSigninPassword, bIsProfilePassword, SessionHelper.User.UserId, Convert.ToString(Session("ChangePassword_OldPassword")), Convert.ToString(Session("ChangePassword_NewPassword")), Convert.ToString(Session("ChangePassword_ConfirmPassword")), strError, strRecover, SessionHelper.IsProfilePasswordRequired, False)
+                        objservice.Close()
+                    Catch
+                        objservice.Abort()
+                        Throw
+                    End Try
 
                     ' Success needs both an empty error and a True result. A True result with an
                     ' error text still goes to the error branch.
@@ -363,9 +368,14 @@ Public Class ChangePassword
 
             ' The final argument is True here and False in uxSave_Click, which repeats this call
             ' after the OTP is confirmed.
-            bValue = objservice.ValidateAndUpdatePassword(bIsSigninPassword, bIsProfilePassword, SessionHelper.User.UserId, uxOldPassword.Text, uxNewPassword.Text, uxConfirmPassword.Text, strError, strRecover, SessionHelper.IsProfilePasswordRequired, True)
+            Try
+                bValue = objservice.ValidateAndUpdatePassword(bIsSigninPassword, bIsProfilePassword, SessionHelper.User.UserId, uxOldPassword.Text, uxNewPassword.Text, uxConfirmPassword.Text, strError, strRecover, SessionHelper.IsProfilePasswordRequired, True)
 
-            objservice.Close()
+                objservice.Close()
+            Catch
+                objservice.Abort()
+                Throw
+            End Try
             If String.IsNullOrEmpty(strError) And bValue Then
                 uxSendOTP.Text = "ReSend OTP"
                 uxSave.Visible = True
