@@ -272,7 +272,7 @@ Public Class ChangePassword
         DisplayNone()
     End Sub
     Protected Sub uxSave_Click(sender As Object, e As System.EventArgs) Handles uxSave.Click
-        Dim bIsSigninPassword As Boolean
+        Dim bIsTransactionPassword As Boolean
         Dim bIsProfilePassword As Boolean
         Try
             ' An empty code is rejected here so that no OTP check or service call is made for it.
@@ -290,12 +290,10 @@ Public Class ChangePassword
                     ' session value throws.
                     Dim strRecover As String = IIf((Session("IS_TRANPASSWORD_REQUIRED").ToString() = 0), False, True)
                     Dim objservice As New MelleLio.WsHelpDesk.Proxy.AuthenticationClient
-                    bIsSigninPassword = False
+                    bIsTransactionPassword = False
                     bIsProfilePassword = False
-                    ' bIsSigninPassword is True only when c_Tran is checked. The success message
-                    ' below reports that case as the transaction password.
                     If c_Tran.Checked = True Then
-                        bIsSigninPassword = True
+                        bIsTransactionPassword = True
                     End If
                     If c_Profile.Checked = True Then
                         bIsProfilePassword = True
@@ -304,7 +302,7 @@ Public Class ChangePassword
                     ' saved are exactly the ones checked in uxSubmit_Click. The final argument is
                     ' False here and True in uxSubmit_Click.
                     Try
-                        bValue = objservice.ValidateAndUpdatePassword(bIsSigninPassword, bIsProfilePassword, SessionHelper.User.UserId, Convert.ToString(Session("ChangePassword_OldPassword")), Convert.ToString(Session("ChangePassword_NewPassword")), Convert.ToString(Session("ChangePassword_ConfirmPassword")), strError, strRecover, SessionHelper.IsProfilePasswordRequired, False)
+                        bValue = objservice.ValidateAndUpdatePassword(bIsTransactionPassword, bIsProfilePassword, SessionHelper.User.UserId, Convert.ToString(Session("ChangePassword_OldPassword")), Convert.ToString(Session("ChangePassword_NewPassword")), Convert.ToString(Session("ChangePassword_ConfirmPassword")), strError, strRecover, SessionHelper.IsProfilePasswordRequired, False)
                         objservice.Close()
                     Catch
                         objservice.Abort()
@@ -317,7 +315,7 @@ Public Class ChangePassword
                         ClearPin()
                         ' The transaction flag is tested first, so it decides the message if both
                         ' flags are set.
-                        If bIsSigninPassword Then
+                        If bIsTransactionPassword Then
                             Show("Transaction Password change successfully.", eMessageType.Information)
                         ElseIf bIsProfilePassword Then
                             Show("Profile Password change successfully.", eMessageType.Information)
@@ -349,18 +347,18 @@ Public Class ChangePassword
 
     Private Sub uxSubmit_Click(sender As Object, e As EventArgs) Handles uxSubmit.Click
         Try
-            Dim bIsSigninPassword As Boolean
+            Dim bIsTransactionPassword As Boolean
             Dim bIsProfilePassword As Boolean
             Dim strError As String = ""
             Dim bValue As Boolean = False
             Dim strRecover As String = IIf((Session("IS_TRANPASSWORD_REQUIRED").ToString() = 0), False, True)
             Dim objservice As New MelleLio.WsHelpDesk.Proxy.AuthenticationClient
-            bIsSigninPassword = False
+            bIsTransactionPassword = False
             bIsProfilePassword = False
             ' These flags must be computed the same way as in uxSave_Click. Otherwise the password
             ' kind checked here could differ from the one saved.
             If c_Tran.Checked = True Then
-                bIsSigninPassword = True
+                bIsTransactionPassword = True
             End If
             If c_Profile.Checked = True Then
                 bIsProfilePassword = True
@@ -369,7 +367,7 @@ Public Class ChangePassword
             ' The final argument is True here and False in uxSave_Click, which repeats this call
             ' after the OTP is confirmed.
             Try
-                bValue = objservice.ValidateAndUpdatePassword(bIsSigninPassword, bIsProfilePassword, SessionHelper.User.UserId, uxOldPassword.Text, uxNewPassword.Text, uxConfirmPassword.Text, strError, strRecover, SessionHelper.IsProfilePasswordRequired, True)
+                bValue = objservice.ValidateAndUpdatePassword(bIsTransactionPassword, bIsProfilePassword, SessionHelper.User.UserId, uxOldPassword.Text, uxNewPassword.Text, uxConfirmPassword.Text, strError, strRecover, SessionHelper.IsProfilePasswordRequired, True)
 
                 objservice.Close()
             Catch
