@@ -394,8 +394,8 @@ Public Class ChangePassword
                 c_Profile.Enabled = False
                 c_Tran.Enabled = False
                 ' The text returned by SendOTP is shown to the user as an information message.
-                Dim srtOTP As String = BizGlobalModule.SendOTP(SessionHelper.LoggedInClientId, 8, 0)
-                Show(srtOTP, eMessageType.Information)
+                Dim strOTPMessage As String = BizGlobalModule.SendOTP(SessionHelper.LoggedInClientId, 8, 0)
+                Show(strOTPMessage, eMessageType.Information)
             Else
                 If strError = "BothPasswordShouldNotBeSame" Then
                     Show("Sign-In/Transaction/Profile Password if any can not be same.")
@@ -414,8 +414,8 @@ Public Class ChangePassword
             ' The old typed code is cleared so that it is not submitted against the newly sent
             ' one.
             uxOTP.Text = String.Empty
-            Dim srtOTP As String = BizGlobalModule.SendOTP(SessionHelper.LoggedInClientId, 8, 0)
-            Show(srtOTP, eMessageType.Information)
+            Dim strOTPMessage As String = BizGlobalModule.SendOTP(SessionHelper.LoggedInClientId, 8, 0)
+            Show(strOTPMessage, eMessageType.Information)
         Catch ex As Exception
             Show(ex.Message)
         End Try
