@@ -240,8 +240,6 @@ Public Class ChangePassword
                 uxOldPasswordReqFieldValidator.ValidationGroup = "SignIn"
                 uxNewPasswordReqFieldValidator.ValidationGroup = "SignIn"
                 uxConfirmPasswordReqFieldValidator.ValidationGroup = "SignIn"
-            Else
-
             End If
         Catch ex As Exception
             Show(ex.Message, eMessageType.Error_Renamed)
