@@ -88,8 +88,8 @@ Partial Public Class changepassword_aspx
         Me.uxPasswordPolicySign = control
         ' The user control is tied to the page before its ID is set, so that it joins the page as
         ' a child control.
-        CType(control, UserControl).InitializeAsUserControl(Me.Page)
-        CType(control, Control).ID = "uxPasswordPolicySign"
+        control.InitializeAsUserControl(Me.Page)
+        control.ID = "uxPasswordPolicySign"
         Return control
     End Function
 
